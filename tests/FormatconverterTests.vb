@@ -1,0 +1,85 @@
+Public Class FormatconverterTests
+    Implements IDisposable
+
+    Private Const ShellFolders As String = "Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders"
+    Private ReadOnly pictures As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private ReadOnly previous As Object
+
+    ' Points the "My Pictures" value, which the form reads on Load, at a folder of the test's own.
+    Public Sub New()
+        Using key = Registry.CurrentUser.CreateSubKey(ShellFolders)
+            previous = key.GetValue("My Pictures")
+            key.SetValue("My Pictures", pictures)
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Using key = Registry.CurrentUser.CreateSubKey(ShellFolders)
+            If previous Is Nothing Then key.DeleteValue("My Pictures") Else key.SetValue("My Pictures", previous)
+        End Using
+        If Directory.Exists(pictures) Then Directory.Delete(pictures, True)
+    End Sub
+
+    ' Raises a control's event as Windows Forms does, through its protected On... method.
+    Private Shared Sub Raise(ByVal control As Object, ByVal method As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {e})
+    End Sub
+
+    Private Shared Function Loaded() As Formatconverter
+        Dim form As New Formatconverter
+        form.Show()
+        Return form
+    End Function
+
+    Private Shared Function Dropped(ByVal ParamArray files() As String) As DragEventArgs
+        Return New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+    End Function
+
+    Private Shared Function Listed(ByVal items As IEnumerable) As String()
+        Return items.Cast(Of Object)().Select(Function(item) item.ToString()).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub LoadListsTheFormatsWithNoneSelected()
+        Using form = Loaded()
+            Assert.Equal({"NONE", "BMP", "JPEG", "GIF", "ICO", "PNG", "TIFF", "WMF"}, Listed(form.ComboBox1.Items))
+            Assert.Equal(0, form.ComboBox1.SelectedIndex)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DropListsEachPictureOnce()
+        Using form = Loaded()
+            Dim enter = Dropped("/p/a.jpg")
+            Raise(form.ListBox1, "OnDragEnter", enter)
+            Assert.Equal(DragDropEffects.Move, enter.Effect)
+
+            Raise(form.ListBox1, "OnDragDrop", Dropped("/p/a.jpg", "/p/b.PNG", "/p/c.bmp", "/p/d.Gif", "/p/e.ico", "/p/f.txt", "/p/g.jpeg"))
+            Raise(form.ListBox1, "OnDragDrop", Dropped("/p/e.ico", "/p/a.jpg"))
+            Assert.Equal({"/p/a.jpg", "/p/b.PNG", "/p/c.bmp", "/p/d.Gif", "/p/e.ico"}, Listed(form.ListBox1.Items))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemoveTakesTheSelectedSourceOnly()
+        Using form = Loaded()
+            Raise(form.ListBox1, "OnDragDrop", Dropped("/p/a.jpg", "/p/b.png"))
+            form.RemoveToolStripMenuItem.PerformClick()
+            Assert.Equal(2, form.ListBox1.Items.Count)
+
+            form.ListBox1.SelectedIndex = 0
+            form.RemoveToolStripMenuItem.PerformClick()
+            Assert.Equal({"/p/b.png"}, Listed(form.ListBox1.Items))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InfoPictureOpensTheAboutScreen()
+        Using form = Loaded()
+            Raise(form.PictureBox3, "OnClick", EventArgs.Empty)
+            Using shown = Application.OpenForms.OfType(Of about)().Single()
+                Assert.Equal("Batch Image Format Converter", shown.Label1.Text)
+            End Using
+        End Using
+    End Sub
+End Class
