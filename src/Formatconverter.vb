@@ -66,16 +66,16 @@ Public Class Formatconverter
         ' This must run before any conversion, because it sets mypicturefolder, which every saved
         ' path starts with.
         regaccessfortemp()
-        Me.BackgroundImage = Image.FromFile(Application.StartupPath & "\pic\bak1.png").Clone
-        PictureBox2.Image = Image.FromFile(Application.StartupPath & "\pic\conv.png").Clone
-        PictureBox3.Image = Image.FromFile(Application.StartupPath & "\pic\info.png").Clone
+        Me.BackgroundImage = Image.FromFile(Application.StartupPath & "/pic/bak1.png").Clone
+        PictureBox2.Image = Image.FromFile(Application.StartupPath & "/pic/conv.png").Clone
+        PictureBox3.Image = Image.FromFile(Application.StartupPath & "/pic/info.png").Clone
         ' Loads the normal close image, since the designer gives PictureBox7 none.
         PictureBox7_MouseLeave(sender, e)
         
     End Sub
     Private Sub setpics()
         Dim icopath As String
-        icopath = Application.StartupPath & "\pic\BFC\"
+        icopath = Application.StartupPath & "/pic/BFC/"
 
         ' These indexes must match the order of the items added in Load, as must the cases in
         ' ImageFormat.
@@ -245,13 +245,13 @@ Public Class Formatconverter
         Call formpaint()
     End Sub
     Private Sub PictureBox7_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox7.MouseHover
-        PictureBox7.Image = Image.FromFile(Application.StartupPath & "\pic\close_hover.png")
+        PictureBox7.Image = Image.FromFile(Application.StartupPath & "/pic/close_hover.png")
     End Sub
     Private Sub PictureBox7_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox7.MouseLeave
-        PictureBox7.Image = Image.FromFile(Application.StartupPath & "\pic\close_normal.png")
+        PictureBox7.Image = Image.FromFile(Application.StartupPath & "/pic/close_normal.png")
     End Sub
     Private Sub PictureBox7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox7.Click
-        PictureBox7.Image = Image.FromFile(Application.StartupPath & "\pic\close_pressed.png")
+        PictureBox7.Image = Image.FromFile(Application.StartupPath & "/pic/close_pressed.png")
         Me.Close()
 
     End Sub
@@ -292,9 +292,9 @@ Public Class Formatconverter
     End Sub
 
     Private Sub PictureBox3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.MouseHover
-        PictureBox3.Image = Image.FromFile(Application.StartupPath & "\pic\info1.png").Clone
+        PictureBox3.Image = Image.FromFile(Application.StartupPath & "/pic/info1.png").Clone
     End Sub
     Private Sub PictureBox3_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.MouseLeave
-        PictureBox3.Image = Image.FromFile(Application.StartupPath & "\pic\info.png").Clone
+        PictureBox3.Image = Image.FromFile(Application.StartupPath & "/pic/info.png").Clone
     End Sub
 End Class

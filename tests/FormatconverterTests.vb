@@ -82,4 +82,21 @@ Public Class FormatconverterTests
             End Using
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PickingAFormatShowsItsPicture()
+        Using form = Loaded()
+            Dim none = CType(form.PictureBox1.Image, Bitmap).GetPixel(0, 0)
+            form.ComboBox1.SelectedIndex = 5
+            Assert.NotEqual(none, CType(form.PictureBox1.Image, Bitmap).GetPixel(0, 0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosePictureClosesTheForm()
+        Using form = Loaded()
+            Raise(form.PictureBox7, "OnClick", EventArgs.Empty)
+            Assert.True(form.IsDisposed)
+        End Using
+    End Sub
 End Class
