@@ -117,16 +117,16 @@ Public Class Formatconverter
         Dim ch1 As Char
         ch1 = ""
         ' Walks backwards from four characters before the end, assuming a dot and a three-letter
-        ' extension. For "C:\a\pic.jpg" it collects "cip" and stops at the backslash, giving
-        ' "pic".
+        ' extension. For "C:\a\pic.jpg" or "/a/pic.jpg" it collects "cip" and stops at the
+        ' backslash or slash, giving "pic".
         For i = 4 To Len(strr)
 
             ch1 = Mid(strr, Len(strr) - i, 1)
 
-            If ch1 = "\" Then Exit For
+            If ch1 = "\" Or ch1 = "/" Then Exit For
             savepath = savepath & ch1
         Next
-        savepath = mypicturefolder & "\" & StrReverse(savepath)
+        savepath = mypicturefolder & "/" & StrReverse(savepath)
         Dim imgW As Integer = Img.Width
         Dim imgH As Integer = Img.Height
 
@@ -214,7 +214,7 @@ Public Class Formatconverter
             MsgBox("Didn't find the path of the 'My Pictures' folder", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folder not found")
         Else
             ' Folder Exists
-            mypicturefolder = picturefolder & "\Wallpaperchanger\BFC\" & Now.Day & Now.Month & Now.Year
+            mypicturefolder = picturefolder & "/Wallpaperchanger/BFC/" & Now.Day & Now.Month & Now.Year
             ' Day, month and year are joined without padding, so day 1 of month 12 and day 11 of
             ' month 2 in the same year share one folder.
             FileIO.FileSystem.CreateDirectory(mypicturefolder)

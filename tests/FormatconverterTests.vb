@@ -99,4 +99,65 @@ Public Class FormatconverterTests
             Assert.True(form.IsDisposed)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ConvertWritesTheBatchInThePickedFormat()
+        Dim sources = Path.Combine(pictures, "sources")
+        Directory.CreateDirectory(sources)
+        Dim one = Path.Combine(sources, "one.png"), two = Path.Combine(sources, "two.bmp")
+        Using picture As New Bitmap(4, 3)
+            picture.Save(one, Imaging.ImageFormat.Png)
+            picture.Save(two, Imaging.ImageFormat.Bmp)
+        End Using
+        Dim folder = pictures & "/Wallpaperchanger/BFC/" & Now.Day & Now.Month & Now.Year
+        Using form = Loaded()
+            Raise(form.ListBox1, "OnDragDrop", Dropped(one, two))
+            form.CheckBox1.Checked = True
+            form.ComboBox1.SelectedIndex = 5
+            Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
+            Assert.Equal({folder & "/one.png", folder & "/two.png"}, Listed(form.CheckedListBox1.CheckedItems))
+            Assert.Equal(2, form.ListBox1.Items.Count)
+
+            form.CheckBox1.Checked = False
+            form.ComboBox1.SelectedIndex = 2
+            Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
+            Assert.Equal(2, form.CheckedListBox1.CheckedItems.Count)
+            Assert.Equal(0, form.ListBox1.Items.Count)
+        End Using
+        For Each name In {"one.png", "two.png", "one.jpg", "two.jpg"}
+            Using written = Image.FromFile(Path.Combine(folder, name))
+                Assert.Equal(If(name.EndsWith("png"), Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg), written.RawFormat)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ConvertNeedsAFormatAndASource()
+        Using form = Loaded()
+            form.CheckedListBox1.Items.Add("earlier")
+            Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
+            Raise(form.ListBox1, "OnDragDrop", Dropped("/p/a.jpg"))
+            Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
+            form.ListBox1.Items.Clear()
+            form.ComboBox1.SelectedIndex = 5
+            Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
+            Assert.Equal({"earlier"}, Listed(form.CheckedListBox1.Items))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FailedSaveIsListedUnticked()
+        Dim source = Path.Combine(pictures, "one.png")
+        Using form = Loaded()
+            Using picture As New Bitmap(4, 3)
+                picture.Save(source, Imaging.ImageFormat.Png)
+            End Using
+            Directory.Delete(pictures & "/Wallpaperchanger", True)
+            Raise(form.ListBox1, "OnDragDrop", Dropped(source))
+            form.ComboBox1.SelectedIndex = 5
+            Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
+            Assert.Equal({pictures & "/Wallpaperchanger/BFC/" & Now.Day & Now.Month & Now.Year & "/one.PNG"}, Listed(form.CheckedListBox1.Items))
+            Assert.Empty(form.CheckedListBox1.CheckedItems)
+        End Using
+    End Sub
 End Class
