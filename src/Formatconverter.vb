@@ -66,9 +66,15 @@ Public Class Formatconverter
         ' This must run before any conversion, because it sets mypicturefolder, which every saved
         ' path starts with.
         regaccessfortemp()
-        Me.BackgroundImage = Image.FromFile(Application.StartupPath & "/pic/bak1.png").Clone
-        PictureBox2.Image = Image.FromFile(Application.StartupPath & "/pic/conv.png").Clone
-        PictureBox3.Image = Image.FromFile(Application.StartupPath & "/pic/info.png").Clone
+        Dim ori As Image = Image.FromFile(Application.StartupPath & "/pic/bak1.png")
+        Me.BackgroundImage = ori.Clone
+        ori.Dispose()
+        ori = Image.FromFile(Application.StartupPath & "/pic/conv.png")
+        PictureBox2.Image = ori.Clone
+        ori.Dispose()
+        ori = Image.FromFile(Application.StartupPath & "/pic/info.png")
+        PictureBox3.Image = ori.Clone
+        ori.Dispose()
         ' Loads the normal close image, since the designer gives PictureBox7 none.
         PictureBox7_MouseLeave(sender, e)
         
@@ -76,6 +82,7 @@ Public Class Formatconverter
     Private Sub setpics()
         Dim icopath As String
         icopath = Application.StartupPath & "/pic/BFC/"
+        Dim old As Image = PictureBox1.Image
 
         ' These indexes must match the order of the items added in Load, as must the cases in
         ' ImageFormat.
@@ -98,6 +105,8 @@ Public Class Formatconverter
                 PictureBox1.Image = Image.FromFile(icopath & "wmf.png")
 
         End Select
+        ' The replaced picture is released, unless no case matched and it is still shown.
+        If old IsNot Nothing AndAlso old IsNot PictureBox1.Image Then old.Dispose()
 
     End Sub
 
@@ -152,7 +161,7 @@ Public Class Formatconverter
                 Case 2
 
                     ''' conversion to jpeg
-                    imgbit.Save(savepath & ".jpg", Imaging.ImageFormat.Jpeg)
+                    imgbit.Save(savepath & ".jpeg", Imaging.ImageFormat.Jpeg)
 
 
                     ''' conversion to gif
@@ -164,8 +173,18 @@ Public Class Formatconverter
 
                 Case 4
 
-                    ''' conversion to ico
-                    imgbit.Save(savepath & ".ico", Imaging.ImageFormat.Icon)
+                    ''' conversion to ico: the imaging library has no icon encoder, so the PNG data
+                    ''' is written behind an icon header with one entry
+                    Dim png As New IO.MemoryStream
+                    imgbit.Save(png, Imaging.ImageFormat.Png)
+                    Dim ico As New IO.BinaryWriter(IO.File.Create(savepath & ".ico"))
+                    ' Reserved, icon type, one image; width and height (0 for 256 and more), no palette,
+                    ' reserved, one plane, 32 bits; then the data's size and its offset after these 22 bytes.
+                    ico.Write(New Byte() {0, 0, 1, 0, 1, 0, If(imgW < 256, imgW, 0), If(imgH < 256, imgH, 0), 0, 0, 1, 0, 32, 0})
+                    ico.Write(CInt(png.Length))
+                    ico.Write(22)
+                    png.WriteTo(ico.BaseStream)
+                    ico.Close()
 
                 Case 5
                     ''' conversion to png
@@ -177,14 +196,32 @@ Public Class Formatconverter
 
                 Case 7
 
-                    '''conversion to wmf
-                    imgbit.Save(savepath & ".wmf", Imaging.ImageFormat.Wmf)
+                    '''conversion to wmf: the imaging library has no metafile encoder either, so the
+                    '''bitmap is written as the one StretchDIB record of a placeable metafile
+                    Dim dib As New IO.MemoryStream
+                    imgbit.Save(dib, Imaging.ImageFormat.Bmp)
+                    Dim record As Integer = 14 + (dib.Length - 14) \ 2
+                    Dim wmf As New IO.BinaryWriter(IO.File.Create(savepath & ".wmf"))
+                    ' In words: the placeable header (key, no handle, bounds, 96 units an inch, reserved,
+                    ' checksum), the metafile header (sizes in words), the window's extent, and StretchDIB
+                    ' (copying source to destination) with the bitmap's header and bits after it.
+                    For Each w As Integer In {&HCDD7, &H9AC6, 0, 0, 0, imgW, imgH, 96, 0, 0, &HCDD7 Xor &H9AC6 Xor imgW Xor imgH Xor 96,
+                                              1, 9, &H300, (record + 17) And &HFFFF, (record + 17) >> 16, 0, record And &HFFFF, record >> 16, 0,
+                                              5, 0, &H20C, imgH, imgW,
+                                              record And &HFFFF, record >> 16, &HF43, &H20, &HCC, 0, imgH, imgW, 0, 0, imgH, imgW, 0, 0}
+                        wmf.Write(CUShort(w))
+                    Next
+                    dib.Position = 14
+                    dib.CopyTo(wmf.BaseStream)
+                    ' The end record: three words long, function 0.
+                    wmf.Write(3)
+                    wmf.Write(CShort(0))
+                    wmf.Close()
 
 
             End Select
 
-            ' The listed extension is the lowercased format name, so JPEG is shown as ".jpeg"
-            ' while the file is written as ".jpg".
+            ' The listed extension is the lowercased format name, as each file is written.
             CheckedListBox1.Items.Add((savepath & "." & LCase(ComboBox1.Items(ComboBox1.SelectedIndex))), True)
 
         Catch ex As Exception
@@ -196,6 +233,7 @@ Public Class Formatconverter
 
         ' Dispose The Bitmap
         imgori.Dispose()
+        Img.Dispose()
         imgbit.Dispose()
 
     End Sub
@@ -214,9 +252,7 @@ Public Class Formatconverter
             MsgBox("Didn't find the path of the 'My Pictures' folder", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folder not found")
         Else
             ' Folder Exists
-            mypicturefolder = picturefolder & "/Wallpaperchanger/BFC/" & Now.Day & Now.Month & Now.Year
-            ' Day, month and year are joined without padding, so day 1 of month 12 and day 11 of
-            ' month 2 in the same year share one folder.
+            mypicturefolder = picturefolder & "/Wallpaperchanger/BFC/" & Now.Day.ToString("00") & Now.Month.ToString("00") & Now.Year
             FileIO.FileSystem.CreateDirectory(mypicturefolder)
         End If
 
@@ -245,10 +281,14 @@ Public Class Formatconverter
         Call formpaint()
     End Sub
     Private Sub PictureBox7_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox7.MouseHover
+        Dim old As Image = PictureBox7.Image
         PictureBox7.Image = Image.FromFile(Application.StartupPath & "/pic/close_hover.png")
+        If old IsNot Nothing Then old.Dispose()
     End Sub
     Private Sub PictureBox7_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox7.MouseLeave
+        Dim old As Image = PictureBox7.Image
         PictureBox7.Image = Image.FromFile(Application.StartupPath & "/pic/close_normal.png")
+        If old IsNot Nothing Then old.Dispose()
     End Sub
     Private Sub PictureBox7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox7.Click
         PictureBox7.Image = Image.FromFile(Application.StartupPath & "/pic/close_pressed.png")
@@ -270,7 +310,10 @@ Public Class Formatconverter
 
         ' The form has no border, so this region gives it 10-pixel rounded corners and is rebuilt
         ' on every paint.
+        Dim old As Region = Me.Region
         Me.Region = New Region(gr)
+        gr.Dispose()
+        If old IsNot Nothing Then old.Dispose()
 
     End Sub
 
@@ -292,9 +335,17 @@ Public Class Formatconverter
     End Sub
 
     Private Sub PictureBox3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.MouseHover
-        PictureBox3.Image = Image.FromFile(Application.StartupPath & "/pic/info1.png").Clone
+        Dim old As Image = PictureBox3.Image
+        Dim ori As Image = Image.FromFile(Application.StartupPath & "/pic/info1.png")
+        PictureBox3.Image = ori.Clone
+        ori.Dispose()
+        If old IsNot Nothing Then old.Dispose()
     End Sub
     Private Sub PictureBox3_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.MouseLeave
-        PictureBox3.Image = Image.FromFile(Application.StartupPath & "/pic/info.png").Clone
+        Dim old As Image = PictureBox3.Image
+        Dim ori As Image = Image.FromFile(Application.StartupPath & "/pic/info.png")
+        PictureBox3.Image = ori.Clone
+        ori.Dispose()
+        If old IsNot Nothing Then old.Dispose()
     End Sub
 End Class

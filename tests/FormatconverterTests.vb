@@ -109,7 +109,7 @@ Public Class FormatconverterTests
             picture.Save(one, Imaging.ImageFormat.Png)
             picture.Save(two, Imaging.ImageFormat.Bmp)
         End Using
-        Dim folder = pictures & "/Wallpaperchanger/BFC/" & Now.Day & Now.Month & Now.Year
+        Dim folder = pictures & "/Wallpaperchanger/BFC/" & Now.ToString("ddMMyyyy")
         Using form = Loaded()
             Raise(form.ListBox1, "OnDragDrop", Dropped(one, two))
             form.CheckBox1.Checked = True
@@ -118,17 +118,32 @@ Public Class FormatconverterTests
             Assert.Equal({folder & "/one.png", folder & "/two.png"}, Listed(form.CheckedListBox1.CheckedItems))
             Assert.Equal(2, form.ListBox1.Items.Count)
 
+            form.ComboBox1.SelectedIndex = 4
+            Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
+            form.ComboBox1.SelectedIndex = 7
+            Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
             form.CheckBox1.Checked = False
             form.ComboBox1.SelectedIndex = 2
             Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
             Assert.Equal(2, form.CheckedListBox1.CheckedItems.Count)
             Assert.Equal(0, form.ListBox1.Items.Count)
         End Using
-        For Each name In {"one.png", "two.png", "one.jpg", "two.jpg"}
+        For Each name In {"one.png", "two.png", "one.jpeg", "two.jpeg"}
             Using written = Image.FromFile(Path.Combine(folder, name))
                 Assert.Equal(If(name.EndsWith("png"), Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg), written.RawFormat)
             End Using
         Next
+        ' An icon file: reserved, icon type, one image of 4 by 3, with its PNG data's size and offset.
+        Dim icon = File.ReadAllBytes(Path.Combine(folder, "one.ico"))
+        Assert.Equal(New Byte() {0, 0, 1, 0, 1, 0, 4, 3}, icon.Take(8).ToArray())
+        Assert.Equal({icon.Length - 22, 22}, {BitConverter.ToInt32(icon, 14), BitConverter.ToInt32(icon, 18)})
+        Using written = Image.FromStream(New MemoryStream(icon, 22, icon.Length - 22))
+            Assert.Equal(New Size(4, 3), written.Size)
+        End Using
+        Using written = Image.FromFile(Path.Combine(folder, "one.wmf"))
+            Assert.Equal(Imaging.ImageFormat.Wmf, written.RawFormat)
+            Assert.Equal(New Size(4, 3), written.Size)
+        End Using
     End Sub
 
     <Fact>
@@ -156,7 +171,7 @@ Public Class FormatconverterTests
             Raise(form.ListBox1, "OnDragDrop", Dropped(source))
             form.ComboBox1.SelectedIndex = 5
             Raise(form.PictureBox1, "OnClick", EventArgs.Empty)
-            Assert.Equal({pictures & "/Wallpaperchanger/BFC/" & Now.Day & Now.Month & Now.Year & "/one.PNG"}, Listed(form.CheckedListBox1.Items))
+            Assert.Equal({pictures & "/Wallpaperchanger/BFC/" & Now.ToString("ddMMyyyy") & "/one.PNG"}, Listed(form.CheckedListBox1.Items))
             Assert.Empty(form.CheckedListBox1.CheckedItems)
         End Using
     End Sub
