@@ -1,6 +1,6 @@
 Imports fileio = Microsoft.VisualBasic.FileIO
 Public Class Formatconverter
-    Dim mypicturefolder As String
+    Dim outputfolder As String
 
     Private Sub ListBox1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListBox1.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
@@ -63,9 +63,9 @@ Public Class Formatconverter
             .SelectedIndex = 0
         End With
         setpics()
-        ' This must run before any conversion, because it sets mypicturefolder, which every saved
+        ' This must run before any conversion, because it sets outputfolder, which every saved
         ' path starts with.
-        regaccessfortemp()
+        setoutputfolder()
         Dim ori As Image = Image.FromFile(Application.StartupPath & "/pic/bak1.png")
         Me.BackgroundImage = ori.Clone
         ori.Dispose()
@@ -85,7 +85,7 @@ Public Class Formatconverter
         Dim old As Image = PictureBox1.Image
 
         ' These indexes must match the order of the items added in Load, as must the cases in
-        ' ImageFormat.
+        ' ConvertImage.
         Select Case ComboBox1.SelectedIndex
             Case 0
                 PictureBox1.Image = Image.FromFile(icopath & "none.png")
@@ -116,11 +116,11 @@ Public Class Formatconverter
     End Sub
 
 
-    Private Sub ImageFormat(ByVal strr As String)
+    Private Sub ConvertImage(ByVal sourcepath As String)
         Dim savetranslucency As Boolean = False
-        Dim imgori As New Bitmap(strr)
+        Dim imgori As New Bitmap(sourcepath)
 
-        Dim Img As Image = Image.FromFile(strr)
+        Dim Img As Image = Image.FromFile(sourcepath)
         Dim savepath As String
         savepath = ""
         Dim ch1 As Char
@@ -128,24 +128,24 @@ Public Class Formatconverter
         ' Walks backwards from four characters before the end, assuming a dot and a three-letter
         ' extension. For "C:\a\pic.jpg" or "/a/pic.jpg" it collects "cip" and stops at the
         ' backslash or slash, giving "pic".
-        For i = 4 To Len(strr)
+        For i = 4 To Len(sourcepath)
 
-            ch1 = Mid(strr, Len(strr) - i, 1)
+            ch1 = Mid(sourcepath, Len(sourcepath) - i, 1)
 
             If ch1 = "\" Or ch1 = "/" Then Exit For
             savepath = savepath & ch1
         Next
-        savepath = mypicturefolder & "/" & StrReverse(savepath)
+        savepath = outputfolder & "/" & StrReverse(savepath)
         Dim imgW As Integer = Img.Width
         Dim imgH As Integer = Img.Height
 
         ' Redraws the source into a new bitmap of the same size, so the saved file comes from a
         ' fresh bitmap rather than the decoded original.
         Dim imgbit As Bitmap = New Bitmap(imgW, imgH)
-        Dim GHD As Graphics = Graphics.FromImage(imgbit)
-        GHD.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        GHD.DrawImage(imgori, New Rectangle(0, 0, imgW, imgH), New Rectangle(0, 0, imgori.Width, imgori.Height), GraphicsUnit.Pixel)
-        GHD.Dispose()
+        Dim imggraphics As Graphics = Graphics.FromImage(imgbit)
+        imggraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        imggraphics.DrawImage(imgori, New Rectangle(0, 0, imgW, imgH), New Rectangle(0, 0, imgori.Width, imgori.Height), GraphicsUnit.Pixel)
+        imggraphics.Dispose()
         Try
 
             Select Case ComboBox1.SelectedIndex
@@ -237,10 +237,10 @@ Public Class Formatconverter
         imgbit.Dispose()
 
     End Sub
-    Private Sub regaccessfortemp()
+    Private Sub setoutputfolder()
 
         ' Get Registry Key For SpecialFolder Names
-        mypicturefolder = ""
+        outputfolder = ""
         Dim RegKey As Microsoft.Win32.RegistryKey
         RegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders", False)
         ' "NULL" is returned when the value is absent and is checked below.
@@ -252,8 +252,8 @@ Public Class Formatconverter
             MsgBox("Didn't find the path of the 'My Pictures' folder", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Folder not found")
         Else
             ' Folder Exists
-            mypicturefolder = picturefolder & "/Wallpaperchanger/BFC/" & Now.Day.ToString("00") & Now.Month.ToString("00") & Now.Year
-            FileIO.FileSystem.CreateDirectory(mypicturefolder)
+            outputfolder = picturefolder & "/Wallpaperchanger/BFC/" & Now.Day.ToString("00") & Now.Month.ToString("00") & Now.Year
+            FileIO.FileSystem.CreateDirectory(outputfolder)
         End If
 
     End Sub
@@ -263,7 +263,7 @@ Public Class Formatconverter
         If ListBox1.Items.Count = 0 Or ComboBox1.SelectedIndex = 0 Then Exit Sub
         CheckedListBox1.Items.Clear()
         For i = 0 To ListBox1.Items.Count - 1
-            ImageFormat(ListBox1.Items(i))
+            ConvertImage(ListBox1.Items(i))
 
         Next
         ' When CheckBox1 is ticked, the sources stay so they can be converted again to another
@@ -326,7 +326,7 @@ Public Class Formatconverter
 
     Private Sub CheckedListBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedListBox1.Click
         ' The quotes keep a folder path with spaces as one argument.
-        Shell("explorer """ & mypicturefolder & """", AppWinStyle.MaximizedFocus)
+        Shell("explorer """ & outputfolder & """", AppWinStyle.MaximizedFocus)
     End Sub
 
     Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
