@@ -117,14 +117,12 @@ Public Class Formatconverter
 
 
     Private Sub ConvertImage(ByVal sourcepath As String)
-        Dim savetranslucency As Boolean = False
         Dim imgori As New Bitmap(sourcepath)
 
         Dim Img As Image = Image.FromFile(sourcepath)
         Dim savepath As String
         savepath = ""
         Dim ch1 As Char
-        ch1 = ""
         ' Walks backwards from four characters before the end, assuming a dot and a three-letter
         ' extension. For "C:\a\pic.jpg" or "/a/pic.jpg" it collects "cip" and stops at the
         ' backslash or slash, giving "pic".
