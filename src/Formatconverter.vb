@@ -66,15 +66,9 @@ Public Class Formatconverter
         ' This must run before any conversion, because it sets outputfolder, which every saved
         ' path starts with.
         setoutputfolder()
-        Dim ori As Image = Image.FromFile(Application.StartupPath & "/pic/bak1.png")
-        Me.BackgroundImage = ori.Clone
-        ori.Dispose()
-        ori = Image.FromFile(Application.StartupPath & "/pic/conv.png")
-        PictureBox2.Image = ori.Clone
-        ori.Dispose()
-        ori = Image.FromFile(Application.StartupPath & "/pic/info.png")
-        PictureBox3.Image = ori.Clone
-        ori.Dispose()
+        Me.BackgroundImage = loadpic("bak1.png")
+        PictureBox2.Image = loadpic("conv.png")
+        PictureBox3.Image = loadpic("info.png")
         ' Loads the normal close image, since the designer gives PictureBox7 none.
         PictureBox7_MouseLeave(sender, e)
         
@@ -334,16 +328,18 @@ Public Class Formatconverter
 
     Private Sub PictureBox3_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox3.MouseHover
         Dim old As Image = PictureBox3.Image
-        Dim ori As Image = Image.FromFile(Application.StartupPath & "/pic/info1.png")
-        PictureBox3.Image = ori.Clone
-        ori.Dispose()
+        PictureBox3.Image = loadpic("info1.png")
         If old IsNot Nothing Then old.Dispose()
     End Sub
     Private Sub PictureBox3_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.MouseLeave
         Dim old As Image = PictureBox3.Image
-        Dim ori As Image = Image.FromFile(Application.StartupPath & "/pic/info.png")
-        PictureBox3.Image = ori.Clone
-        ori.Dispose()
+        PictureBox3.Image = loadpic("info.png")
         If old IsNot Nothing Then old.Dispose()
     End Sub
+    ' A copy of one of the program's pictures, so that its file is not held open while it is shown.
+    Private Function loadpic(ByVal name As String) As Image
+        Using ori As Image = Image.FromFile(Application.StartupPath & "/pic/" & name)
+            Return ori.Clone
+        End Using
+    End Function
 End Class
